@@ -43,6 +43,7 @@ Public Class usbstop2
         Microsoft.Win32.RegistryValueKind.String)
         MessageBox.Show("ライセンスを確認しますので再度「usbstop2」を起動して下さい。", "ライセンス確認", MessageBoxButtons.OK, _
         MessageBoxIcon.Information)
+        Me.Enabled = True
         Me.Close()
     End Sub
     Private Sub ninsyou()
@@ -294,6 +295,7 @@ Public Class usbstop2
             MessageBox.Show("USB機能無効設定解除をしてusbstopを終了します。", "usbstop終了", MessageBoxButtons.OK, _
             MessageBoxIcon.Information)
             nousbstopcommit()
+            Me.Enabled = True
             Me.Close()
         Else
             MessageBox.Show("パスワードが違います。", "パスワード不一致", MessageBoxButtons.OK, _
@@ -362,6 +364,7 @@ Public Class usbstop2
             Else
 
             End If
+            Me.Enabled = True
             Me.Close()
         End If
     End Sub
