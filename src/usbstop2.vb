@@ -37,7 +37,7 @@ Public Class usbstop2
         Microsoft.Win32.RegistryValueKind.String)
         My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\belnelor_usbstop\time", "time", "600000", _
         Microsoft.Win32.RegistryValueKind.String)
-        My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\belnelor_usbstop\pass", "pass", "tnXm986AN5uXw7D6sBAObD==", _
+        My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\belnelor_usbstop\pass", "pass", "tnBv314ND8tNc4G0vCYTtQ==", _
         Microsoft.Win32.RegistryValueKind.String)
         My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\belnelor_usbstop\input", "input", "input", _
         Microsoft.Win32.RegistryValueKind.String)
@@ -57,7 +57,7 @@ Public Class usbstop2
             Microsoft.Win32.RegistryValueKind.String)
         End If
         If (pass = "no") Then
-            My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\belnelor_usbstop\pass", "pass", "tnXm986AN5uXw7D6sBAObD==", _
+            My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\belnelor_usbstop\pass", "pass", "tnBv314ND8tNc4G0vCYTtQ==", _
             Microsoft.Win32.RegistryValueKind.String)
         Else
             My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\belnelor_usbstop\pass", "pass", CStr(pass), _
@@ -73,8 +73,8 @@ Public Class usbstop2
         timesetvalue = time
         setteipassword = pass
 
-        If (setteipassword = "tnXm986AN5uXw7D6sBAObD==") Then
-            Me.password.Text = "tnXm986AN5uXw7D6sBAObD=="
+        If (setteipassword = "tnBv314ND8tNc4G0vCYTtQ==") Then
+            Me.password.Text = "tnBv314ND8tNc4G0vCYTtQ=="
         Else
             Me.password.Text = Replace(setteipassword, vbCrLf, "")
         End If
@@ -247,8 +247,8 @@ Public Class usbstop2
         Dim e As String
         e = pass
 
-        If (e = "tnXm986AN5uXw7D6sBAObD==") Then
-            Me.password.Text = "tnXm986AN5uXw7D6sBAObD=="
+        If (e = "tnBv314ND8tNc4G0vCYTtQ==") Then
+            Me.password.Text = "tnBv314ND8tNc4G0vCYTtQ=="
         Else
             Me.password.Text = Replace(e, vbCrLf, "")
         End If
@@ -278,8 +278,8 @@ Public Class usbstop2
         Dim e As String
         e = pass
 
-        If (e = "tnXm986AN5uXw7D6sBAObD==") Then
-            Me.password.Text = "tnXm986AN5uXw7D6sBAObD=="
+        If (e = "tnBv314ND8tNc4G0vCYTtQ==") Then
+            Me.password.Text = "tnBv314ND8tNc4G0vCYTtQ=="
         Else
             Me.password.Text = Replace(e, vbCrLf, "")
         End If
@@ -312,8 +312,8 @@ Public Class usbstop2
         Dim e As String
         e = pass
 
-        If (e = "tnXm986AN5uXw7D6sBAObD==") Then
-            Me.password.Text = "tnXm986AN5uXw7D6sBAObD=="
+        If (e = "tnBv314ND8tNc4G0vCYTtQ==") Then
+            Me.password.Text = "tnBv314ND8tNc4G0vCYTtQ=="
         Else
             Me.password.Text = Replace(e, vbCrLf, "")
         End If
