@@ -1,0 +1,62 @@
+Imports System.Reflection
+
+''' <summary>
+''' Each test starts from an empty HKEY_LOCAL_MACHINE\SOFTWARE\belnelor_usbstop and removes what the
+''' code wrote under HKEY_LOCAL_MACHINE\SYSTEM; the forms it started are disposed.
+''' </summary>
+Public MustInherit Class RegistryTest
+    Implements IDisposable
+
+    Protected Const Services As String = "HKEY_LOCAL_MACHINE\SYSTEM\CurrentControlSet\Services\"
+    Protected Const Policies As String = "HKEY_LOCAL_MACHINE\SYSTEM\CurrentControlSet\Control\StorageDevicePolicies"
+    Protected Const WindowsXP As String = "Microsoft Windows XP Professional"
+    Protected Shared ReadOnly DefaultPass As String = New angou("usbstop").EncryptData("usbstop")
+    Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
+    Private ReadOnly started As New List(Of usbstop2)
+
+    Sub New()
+        Clean()
+    End Sub
+
+    Private Shared Sub Clean()
+        For Each key In {"SOFTWARE\belnelor_usbstop", "SYSTEM\CurrentControlSet\Services\USBSTOR",
+                         "SYSTEM\CurrentControlSet\Services\Cdrom", "SYSTEM\CurrentControlSet\Services\Flpydisk",
+                         "SYSTEM\CurrentControlSet\Control\StorageDevicePolicies"}
+            Registry.LocalMachine.DeleteSubKeyTree(key, False)
+        Next
+    End Sub
+
+    ''' <summary>The program's own value name under HKEY_LOCAL_MACHINE\SOFTWARE\belnelor_usbstop\name.</summary>
+    Protected Shared Function Value(ByVal name As String) As Object
+        Return Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\belnelor_usbstop\" & name, name, Nothing)
+    End Function
+
+    Protected Shared Function Start(ByVal service As String) As Object
+        Return Registry.GetValue(Services & service, "Start", Nothing)
+    End Function
+
+    Protected Shared Function Field(ByVal form As usbstop2, ByVal name As String) As Object
+        Return GetType(usbstop2).GetField(name, Flags).GetValue(form)
+    End Function
+
+    ''' <summary>A new usbstop2 behind the licence: its own ninsyou(), what Load runs once the licence matches.</summary>
+    Protected Function Behind(Optional ByVal osname As String = Nothing, Optional ByVal captions As List(Of String) = Nothing) As usbstop2
+        Dim form As New usbstop2
+        started.Add(form)
+        If osname IsNot Nothing Then GetType(usbstop2).GetField("osname", Flags).SetValue(form, osname)
+        Using d As New Dialogs()
+            GetType(usbstop2).GetMethod("ninsyou", Flags).Invoke(form, Nothing)
+            If captions IsNot Nothing Then captions.AddRange(d.Captions)
+        End Using
+        Return form
+    End Function
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each form In started
+            form.NotifyIcon1.Visible = False
+            form.NotifyIcon2.Visible = False
+            form.Dispose()
+        Next
+        Clean()
+    End Sub
+End Class
