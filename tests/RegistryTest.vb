@@ -18,7 +18,7 @@ Public MustInherit Class RegistryTest
         Clean()
     End Sub
 
-    Private Shared Sub Clean()
+    Protected Shared Sub Clean()
         For Each key In {"SOFTWARE\belnelor_usbstop", "SYSTEM\CurrentControlSet\Services\USBSTOR",
                          "SYSTEM\CurrentControlSet\Services\Cdrom", "SYSTEM\CurrentControlSet\Services\Flpydisk",
                          "SYSTEM\CurrentControlSet\Control\StorageDevicePolicies"}
@@ -45,10 +45,19 @@ Public MustInherit Class RegistryTest
         started.Add(form)
         If osname IsNot Nothing Then GetType(usbstop2).GetField("osname", Flags).SetValue(form, osname)
         Using d As New Dialogs()
+            Dim handle = form.Handle
             GetType(usbstop2).GetMethod("ninsyou", Flags).Invoke(form, Nothing)
             If captions IsNot Nothing Then captions.AddRange(d.Captions)
         End Using
         Return form
+    End Function
+
+    ''' <summary>Clicks the menu item and answers its dialogs; returns their captions.</summary>
+    Protected Shared Function Click(ByVal item As ToolStripItem, ByVal ParamArray answers() As String) As List(Of String)
+        Using d As New Dialogs(answers)
+            item.PerformClick()
+            Return d.Captions
+        End Using
     End Function
 
     Public Sub Dispose() Implements IDisposable.Dispose
