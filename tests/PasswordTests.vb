@@ -1,14 +1,9 @@
 Public Class PasswordTests
     Inherits RegistryTest
 
-    Sub New()
-        ' The first start stores the default password; a form reads it when made, as at the next start.
-        Behind()
-    End Sub
-
     <Fact>
     Public Sub DefaultPasswordReleasesUsbAndAWrongOneDoesNot()
-        Dim form = Behind(WindowsXP)
+        Dim form = Restarted(WindowsXP)
         Assert.Equal({"USB機能無効設定解除パスワード入力", "パスワード不一致"}, Click(form.USB制御解除UToolStripMenuItem, "wrong"))
         Assert.Equal("1", Field(form, "usbinfo"))
         Assert.Equal(4, Start("USBSTOR"))
@@ -25,7 +20,7 @@ Public Class PasswordTests
 
     <Fact>
     Public Sub ExitNeedsThePasswordAndReleasesUsb()
-        Dim form = Behind(WindowsXP)
+        Dim form = Restarted(WindowsXP)
         Assert.Equal({"usbstop終了パスワード入力", "パスワード不一致"}, Click(form.USBSTOP終了XToolStripMenuItem, "wrong"))
         Assert.False(form.IsDisposed)
 
@@ -36,20 +31,20 @@ Public Class PasswordTests
 
     <Fact>
     Public Sub NewPasswordReplacesTheDefaultOne()
-        Dim form = Behind(WindowsXP)
+        Dim form = Restarted(WindowsXP)
         Assert.Equal({"USB機能無効設定解除パスワード入力", "USB機能無効設定新パスワード入力", "パスワード確認", "パスワード設定完了"},
                      Click(form.パスワード設定PToolStripMenuItem, "usbstop", "abc", "Yes"))
         Assert.Equal(New angou("abc").EncryptData("abc"), Value("pass"))
         Assert.True(form.IsDisposed)
 
-        Dim restarted = Behind(WindowsXP)
-        Assert.Contains("パスワード不一致", Click(restarted.USB制御解除UToolStripMenuItem, "usbstop"))
-        Assert.Contains("USB使用可能", Click(restarted.USB制御解除UToolStripMenuItem, "abc"))
+        Dim again = Behind(WindowsXP)
+        Assert.Contains("パスワード不一致", Click(again.USB制御解除UToolStripMenuItem, "usbstop"))
+        Assert.Contains("USB使用可能", Click(again.USB制御解除UToolStripMenuItem, "abc"))
     End Sub
 
     <Fact>
     Public Sub AnsweringNoKeepsThePassword()
-        Dim form = Behind()
+        Dim form = Restarted()
         Assert.Equal({"USB機能無効設定解除パスワード入力", "USB機能無効設定新パスワード入力", "パスワード確認", "パスワード設定無効"},
                      Click(form.パスワード設定PToolStripMenuItem, "usbstop", "abc", "No"))
         Assert.Equal(DefaultPass, Value("pass"))

@@ -52,6 +52,12 @@ Public MustInherit Class RegistryTest
         Return form
     End Function
 
+    ''' <summary>A form behind the licence at a later start: it reads the defaults that the first start stored.</summary>
+    Protected Function Restarted(Optional ByVal osname As String = Nothing) As usbstop2
+        Behind()
+        Return Behind(osname)
+    End Function
+
     ''' <summary>Clicks the menu item and answers its dialogs; returns their captions.</summary>
     Protected Shared Function Click(ByVal item As ToolStripItem, ByVal ParamArray answers() As String) As List(Of String)
         Using d As New Dialogs(answers)
