@@ -26,7 +26,7 @@ Public MustInherit Class RegistryTest
         Next
     End Sub
 
-    ''' <summary>The program's own value name under HKEY_LOCAL_MACHINE\SOFTWARE\belnelor_usbstop\name.</summary>
+    ''' <summary>The value that the program stores as name under HKEY_LOCAL_MACHINE\SOFTWARE\belnelor_usbstop.</summary>
     Protected Shared Function Value(ByVal name As String) As Object
         Return Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\belnelor_usbstop\" & name, name, Nothing)
     End Function
@@ -45,6 +45,7 @@ Public MustInherit Class RegistryTest
         started.Add(form)
         If osname IsNot Nothing Then GetType(usbstop2).GetField("osname", Flags).SetValue(form, osname)
         Using d As New Dialogs()
+            ' The program's form has its window when ninsyou() runs: it is shown, with Opacity 0.
             Dim handle = form.Handle
             GetType(usbstop2).GetMethod("ninsyou", Flags).Invoke(form, Nothing)
             If captions IsNot Nothing Then captions.AddRange(d.Captions)
