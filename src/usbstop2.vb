@@ -8,7 +8,7 @@ Public Class usbstop2
         System.Environment.SpecialFolder.Startup) & _
         "\usbstop2.exe"
     Dim path As String = "usbstop2.exe"
-    Dim pathkensaku As String = System.IO.Path.GetFullPath(path)
+    Dim pathkensaku As String = System.IO.Path.Combine(System.IO.Path.GetDirectoryName(GetType(usbstop2).Assembly.Location), path)
     Dim time As String = CStr(My.Computer.Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\belnelor_usbstop\time", "time", "no"))
     Dim pass As String = CStr(My.Computer.Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\belnelor_usbstop\pass", "pass", "no"))
     Dim inputpass As String = CStr(My.Computer.Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\belnelor_usbstop\input", "input", "no"))
@@ -104,9 +104,16 @@ Public Class usbstop2
             My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\SYSTEM\CurrentControlSet\Services\Flpydisk", "Start", 4)
         Else
         End If
+        If Err.Number <> 0 Then
+            NotifyIcon1.Visible = False
+            MessageBox.Show("USBを無効にできませんでした。" + vbCrLf + _
+            "管理者として実行して下さい。", "USB無効失敗", MessageBoxButtons.OK, _
+            MessageBoxIcon.Warning)
+            Return
+        End If
         NotifyIcon1.Visible = True
         NotifyIcon2.Visible = False
-        NotifyIcon1.Icon = New System.Drawing.Icon("usbstop2_icon.ico")
+        NotifyIcon1.Icon = My.Resources.usbstop2_icon
         NotifyIcon1.Text = "USB無効中"
         usbinfo = "1"
         MessageBox.Show("USBが無効です。" + vbCrLf + _
@@ -130,9 +137,15 @@ Public Class usbstop2
             My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\SYSTEM\CurrentControlSet\Services\Flpydisk", "Start", 3)
         Else
         End If
+        If Err.Number <> 0 Then
+            MessageBox.Show("USBを有効にできませんでした。" + vbCrLf + _
+            "管理者として実行して下さい。", "USB有効失敗", MessageBoxButtons.OK, _
+            MessageBoxIcon.Warning)
+            Return
+        End If
         NotifyIcon1.Visible = False
         NotifyIcon2.Visible = True
-        NotifyIcon2.Icon = New System.Drawing.Icon("usbstop2_icon2.ico")
+        NotifyIcon2.Icon = My.Resources.usbstop2_icon2
         NotifyIcon2.Text = "USB有効中"
         usbinfo = "0"
         MessageBox.Show("USBが使用可能です。" + vbCrLf + _
@@ -188,7 +201,7 @@ Public Class usbstop2
         Dim strRet As String
         Dim strRet2 As Integer
         strRet = InputBox("USB機能無効移行設定時間を何分に設定しますか？", "USB機能無効移行設定時間", "10")
-        If (IsNumeric(strRet)) Then
+        If (IsNumeric(strRet)) AndAlso CDbl(strRet) >= 1 AndAlso CDbl(strRet) <= 35791 Then
             strRet2 = CInt(strRet) * 60000
 
         Else
@@ -352,6 +365,12 @@ Public Class usbstop2
             reto2 = angouka温酒斬華.EncryptData(strMsg)
             My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\belnelor_usbstop\pass", "pass", reto2, _
             Microsoft.Win32.RegistryValueKind.String)
+            If Err.Number <> 0 Then
+                MessageBox.Show("パスワードを保存できませんでした。" + vbCrLf + _
+                "管理者として実行して下さい。", "パスワード設定失敗", MessageBoxButtons.OK, _
+                MessageBoxIcon.Warning)
+                Return
+            End If
             Me.password.Text = Replace(reto2, vbCrLf, "")
             MessageBox.Show("パスワード設定が完了しました。" + vbCrLf + _
             "設定を有効にしますので「usbstop2」を再起動して下さい。", "パスワード設定完了", MessageBoxButtons.OK, _

@@ -18,6 +18,22 @@ Public Class JobTests
     End Sub
 
     <Fact>
+    Public Sub FailedServiceWritesAreReportedAndKeepTheState()
+        Dim form = Restarted(WindowsXP)
+        Unwritable("SYSTEM\CurrentControlSet\Services\USBSTOR")
+        Assert.Equal({"USB機能無効設定解除パスワード入力", "USB有効失敗"}, Click(form.USB制御解除UToolStripMenuItem, "usbstop"))
+        Assert.Equal("1", Field(form, "usbinfo"))
+        Assert.True(form.NotifyIcon1.Visible)
+
+        Dim captions As New List(Of String)
+        form = Behind(WindowsXP, captions)
+        Assert.Equal({"USB無効失敗"}, captions)
+        Assert.Equal("0", Field(form, "usbinfo"))
+        Assert.False(form.NotifyIcon1.Visible)
+        Assert.True(form.NotifyIcon2.Visible)
+    End Sub
+
+    <Fact>
     Public Sub StoredTimeSetsTheTimer()
         Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\belnelor_usbstop\time", "time", "120000")
         Assert.Equal(120000, Behind().Timer1.Interval)
@@ -76,6 +92,12 @@ Public Class JobTests
         Try
             Assert.Equal({"スタートアップ登録完了"}, Click(form.登録TToolStripMenuItem))
             Assert.True(File.Exists(sup))
+            ' Started from the Startup folder, where only the exe was copied, the copy starts and asks for the key.
+            Using copy = Process.Start(New ProcessStartInfo("mono", """" & Path.GetFullPath(sup) & """") With {
+                    .UseShellExecute = False, .WorkingDirectory = Path.GetDirectoryName(Path.GetFullPath(sup))})
+                Assert.False(copy.WaitForExit(3000))
+                copy.Kill()
+            End Using
             Assert.Equal({"スタートアップ登録済み"}, Click(form.登録TToolStripMenuItem))
             Assert.Equal({"スタートアップ削除完了"}, Click(form.削除DToolStripMenuItem))
             Assert.False(File.Exists(sup))

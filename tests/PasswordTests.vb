@@ -43,6 +43,15 @@ Public Class PasswordTests
     End Sub
 
     <Fact>
+    Public Sub PasswordThatCannotBeStoredIsNotReportedSet()
+        Dim form = Restarted()
+        Unwritable("SOFTWARE\belnelor_usbstop\pass")
+        Assert.Equal({"USB機能無効設定解除パスワード入力", "USB機能無効設定新パスワード入力", "パスワード確認", "パスワード設定失敗"},
+                     Click(form.パスワード設定PToolStripMenuItem, "usbstop", "abc", "Yes"))
+        Assert.False(form.IsDisposed)
+    End Sub
+
+    <Fact>
     Public Sub AnsweringNoKeepsThePassword()
         Dim form = Restarted()
         Assert.Equal({"USB機能無効設定解除パスワード入力", "USB機能無効設定新パスワード入力", "パスワード確認", "パスワード設定無効"},

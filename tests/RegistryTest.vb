@@ -13,6 +13,7 @@ Public MustInherit Class RegistryTest
     Protected Shared ReadOnly DefaultPass As String = New angou("usbstop").EncryptData("usbstop")
     Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
     Private ReadOnly started As New List(Of usbstop2)
+    Private ReadOnly blocked As New List(Of String)
 
     Sub New()
         Clean()
@@ -38,6 +39,16 @@ Public MustInherit Class RegistryTest
     Protected Shared Function Field(ByVal form As usbstop2, ByVal name As String) As Object
         Return GetType(usbstop2).GetField(name, Flags).GetValue(form)
     End Function
+
+    ''' <summary>Writes to the key fail from now on, as they do without administrator rights: a file stands
+    ''' where Mono's file-backed registry keeps the key's folder.</summary>
+    Protected Sub Unwritable(ByVal key As String)
+        Registry.LocalMachine.DeleteSubKeyTree(key, False)
+        Dim folder = IO.Path.Combine(IO.Path.GetDirectoryName(Runtime.InteropServices.RuntimeEnvironment.SystemConfigurationFile),
+                                     "..", "registry", "LocalMachine", key.ToLowerInvariant().Replace("\", "/"))
+        IO.File.WriteAllText(folder, "")
+        blocked.Add(folder)
+    End Sub
 
     ''' <summary>A new usbstop2 behind the licence: its own ninsyou(), what Load runs once the licence matches.</summary>
     Protected Function Behind(Optional ByVal osname As String = Nothing, Optional ByVal captions As List(Of String) = Nothing) As usbstop2
@@ -73,6 +84,7 @@ Public MustInherit Class RegistryTest
             form.NotifyIcon2.Visible = False
             form.Dispose()
         Next
+        blocked.ForEach(AddressOf IO.File.Delete)
         Clean()
     End Sub
 End Class
