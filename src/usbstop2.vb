@@ -109,6 +109,7 @@ Public Class usbstop2
             MessageBox.Show("USBを無効にできませんでした。" + vbCrLf + _
             "管理者として実行して下さい。", "USB無効失敗", MessageBoxButtons.OK, _
             MessageBoxIcon.Warning)
+            Timer1.Start()
             Return
         End If
         NotifyIcon1.Visible = True
