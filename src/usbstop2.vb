@@ -162,7 +162,7 @@ Public Class usbstop2
             MessageBox.Show("USB機能無効設定解除中です。", "USB機能無効設定解除中", MessageBoxButtons.OK, _
             MessageBoxIcon.Information)
         Else
-            angoudecoding()
+            kaijopasswordcheck()
         End If
     End Sub
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
@@ -175,7 +175,7 @@ Public Class usbstop2
     Private Sub USBSTOP終了XToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles USBSTOP終了XToolStripMenuItem.Click
         On Error Resume Next
 
-        angoudecoding2()
+        syuuryoupasswordcheck()
     End Sub
 
     Private Sub バージョン情報VToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles バージョン情報VToolStripMenuItem.Click
@@ -220,7 +220,7 @@ Public Class usbstop2
 
     Private Sub パスワード設定PToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles パスワード設定PToolStripMenuItem.Click
         On Error Resume Next
-        angoudecoding3()
+        henkoupasswordcheck()
     End Sub
 
 
@@ -252,7 +252,7 @@ Public Class usbstop2
            MessageBoxIcon.Information)
         End If
     End Sub
-    Sub angoudecoding()
+    Sub kaijopasswordcheck()
         On Error Resume Next
         Dim reto As String
         Dim strRet As String
@@ -283,7 +283,7 @@ Public Class usbstop2
         End If
     End Sub
 
-    Sub angoudecoding2()
+    Sub syuuryoupasswordcheck()
         On Error Resume Next
         Dim reto As String
         Dim strRet As String
@@ -317,7 +317,7 @@ Public Class usbstop2
         End If
     End Sub
 
-    Sub angoudecoding3()
+    Sub henkoupasswordcheck()
         On Error Resume Next
         Dim reto As String
         Dim strRet As String
@@ -341,13 +341,13 @@ Public Class usbstop2
         Me.input.Text = Replace(reto, vbCrLf, "")
         If Replace(Me.password.Text, vbCrLf, "") = Replace(Me.input.Text, vbCrLf, "") Then
 
-            angoudecoding4()
+            newpasswordsettei()
         Else
             MessageBox.Show("パスワードが違います。", "パスワード不一致", MessageBoxButtons.OK, _
             MessageBoxIcon.Warning)
         End If
     End Sub
-    Sub angoudecoding4()
+    Sub newpasswordsettei()
         On Error Resume Next
         Dim reto As Object
         Dim retostr As String
