@@ -53,14 +53,14 @@ Public Class usbstop2
             My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\belnelor_usbstop\time", "time", "600000", _
             Microsoft.Win32.RegistryValueKind.String)
         Else
-            My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\belnelor_usbstop\time", "time", CStr(time), _
+            My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\belnelor_usbstop\time", "time", time, _
             Microsoft.Win32.RegistryValueKind.String)
         End If
         If (pass = "no") Then
             My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\belnelor_usbstop\pass", "pass", "tnBv314ND8tNc4G0vCYTtQ==", _
             Microsoft.Win32.RegistryValueKind.String)
         Else
-            My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\belnelor_usbstop\pass", "pass", CStr(pass), _
+            My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\belnelor_usbstop\pass", "pass", pass, _
             Microsoft.Win32.RegistryValueKind.String)
         End If
         If (inputpass = "no") Then
@@ -258,18 +258,14 @@ Public Class usbstop2
         Dim strRet As String
         strRet = InputBox("USB機能無効設定解除パスワードを入力して下さい。" + vbCrLf + _
         "パスワードを設定していない場合はそのままです。", "USB機能無効設定解除パスワード入力", "usbstop")
-        Dim e As String
-        e = pass
 
-        If (e = "tnBv314ND8tNc4G0vCYTtQ==") Then
+        If (pass = "tnBv314ND8tNc4G0vCYTtQ==") Then
             Me.password.Text = "tnBv314ND8tNc4G0vCYTtQ=="
         Else
-            Me.password.Text = Replace(e, vbCrLf, "")
+            Me.password.Text = Replace(pass, vbCrLf, "")
         End If
-        Dim strMsg As String
-        strMsg = strRet
-        Dim angouka温酒斬華 As New angou(strMsg)
-        reto = angouka温酒斬華.EncryptData(strMsg)
+        Dim angouka温酒斬華 As New angou(strRet)
+        reto = angouka温酒斬華.EncryptData(strRet)
         My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\belnelor_usbstop\input", "input", reto, _
         Microsoft.Win32.RegistryValueKind.String)
 
@@ -289,18 +285,14 @@ Public Class usbstop2
         Dim strRet As String
         strRet = InputBox("usbstop終了パスワードを入力して下さい。" + vbCrLf + _
         "パスワードを設定していない場合はそのままです。", "usbstop終了パスワード入力", "usbstop")
-        Dim e As String
-        e = pass
 
-        If (e = "tnBv314ND8tNc4G0vCYTtQ==") Then
+        If (pass = "tnBv314ND8tNc4G0vCYTtQ==") Then
             Me.password.Text = "tnBv314ND8tNc4G0vCYTtQ=="
         Else
-            Me.password.Text = Replace(e, vbCrLf, "")
+            Me.password.Text = Replace(pass, vbCrLf, "")
         End If
-        Dim strMsg As String
-        strMsg = strRet
-        Dim angouka温酒斬華 As New angou(strMsg)
-        reto = angouka温酒斬華.EncryptData(strMsg)
+        Dim angouka温酒斬華 As New angou(strRet)
+        reto = angouka温酒斬華.EncryptData(strRet)
         My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\belnelor_usbstop\input", "input", reto, _
         Microsoft.Win32.RegistryValueKind.String)
 
@@ -323,18 +315,14 @@ Public Class usbstop2
         Dim strRet As String
         strRet = InputBox("USB機能無効設定の解除パスワードを入力して下さい。" + vbCrLf + _
         "パスワードを設定していない場合はそのままです。", "USB機能無効設定解除パスワード入力", "usbstop")
-        Dim e As String
-        e = pass
 
-        If (e = "tnBv314ND8tNc4G0vCYTtQ==") Then
+        If (pass = "tnBv314ND8tNc4G0vCYTtQ==") Then
             Me.password.Text = "tnBv314ND8tNc4G0vCYTtQ=="
         Else
-            Me.password.Text = Replace(e, vbCrLf, "")
+            Me.password.Text = Replace(pass, vbCrLf, "")
         End If
-        Dim strMsg As String
-        strMsg = strRet
-        Dim angouka温酒斬華 As New angou(strMsg)
-        reto = angouka温酒斬華.EncryptData(strMsg)
+        Dim angouka温酒斬華 As New angou(strRet)
+        reto = angouka温酒斬華.EncryptData(strRet)
         My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\belnelor_usbstop\input", "input", reto, _
         Microsoft.Win32.RegistryValueKind.String)
 
@@ -360,10 +348,8 @@ Public Class usbstop2
         Else
 
             Dim reto2 As String
-            Dim strMsg As String
-            strMsg = retostr
-            Dim angouka温酒斬華 As New angou(strMsg)
-            reto2 = angouka温酒斬華.EncryptData(strMsg)
+            Dim angouka温酒斬華 As New angou(retostr)
+            reto2 = angouka温酒斬華.EncryptData(retostr)
             My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\belnelor_usbstop\pass", "pass", reto2, _
             Microsoft.Win32.RegistryValueKind.String)
             If Err.Number <> 0 Then
