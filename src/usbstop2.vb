@@ -200,18 +200,18 @@ Public Class usbstop2
     Private Sub USB機能無効設定時間TToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles USB機能無効設定時間TToolStripMenuItem.Click
         On Error Resume Next
         Dim strRet As String
-        Dim strRet2 As Integer
+        Dim interval As Integer
         strRet = InputBox("USB機能無効移行設定時間を何分に設定しますか？", "USB機能無効移行設定時間", "10")
         If (IsNumeric(strRet)) AndAlso CDbl(strRet) >= 1 AndAlso CDbl(strRet) <= 35791 Then
-            strRet2 = CInt(strRet) * 60000
+            interval = CInt(strRet) * 60000
 
         Else
             MessageBox.Show("数字を入力して下さい。", "入力エラー", MessageBoxButtons.OK, _
             MessageBoxIcon.Warning)
             Return
         End If
-        My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\belnelor_usbstop\time", "time", strRet2)
-        Timer1.Interval = strRet2
+        My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\belnelor_usbstop\time", "time", interval)
+        Timer1.Interval = interval
         Timer1.Stop()
         Timer1.Start()
         MessageBox.Show(strRet + "分に設定しました。", "USB機能無効設定時間設定完了", MessageBoxButtons.OK, _
