@@ -7,7 +7,7 @@ Public NotInheritable Class readme
     ''' <summary>
     ''' Closing here reports Cancel, the button's DialogResult, to ShowDialog callers.
     ''' </summary>
-    Private Sub OKButton_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OKButton.Click
+    Private Sub OKButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OKButton.Click
         On Error Resume Next
         Me.Close()
     End Sub
